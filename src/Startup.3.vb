@@ -57,8 +57,9 @@ Partial Public Class Startup
             If drivename.DriveType = DriveType.Fixed Then
                 Dim itm As New ListViewItem
                 ' Keeps the drive letter only, so "C:\" becomes "C", matching the DriveIcons
-                ' subkey name.
-                itm.Text = drivename.Name.Split(":")(0)
+                ' subkey name. Under Mono a drive is a mount point such as "/", which its registry
+                ' would take as a path out of the registry, so "/" becomes "_".
+                itm.Text = drivename.Name.Split(":")(0).Replace("/", "_")
                 ' "Not Selected" is the sentinel for no icon chosen. hdd_Click and ItemCheck both
                 ' compare against this exact text.
                 itm.SubItems.Add("Not Selected")
@@ -342,29 +343,29 @@ Partial Public Class Startup
 #End Region
 #Region "Close Event"
     ''' <summary>
-    ''' Walks up from the selected node to the "Computer Tweaks" root. With no selected node, or no
-    ''' such root, this throws.
+    ''' Walks up from the selected node to "My Computer", saving the node path that expand_tree
+    ''' walks at the next start.
     ''' </summary>
     Private Sub Startup_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         reg = reg_parser("HKEY_CURRENT_USER", "Software")
         reg = reg.CreateSubKey("Win manager\Lastvisit")
         selected_node = TreeView1.SelectedNode
         Dim index As String
-        Do While selected_node.Text <> "Computer Tweaks"
-            index = "\" & selected_node.Index & Me.ToString
+        Do Until selected_node.Text = "My Computer"
+            index = "\" & selected_node.Index & index
             selected_node = selected_node.Parent
         Loop
         Fading_Effect.fadeout(Me, 5)
-        index = "\" & selected_node.Index & Me.ToString
-        reg.SetValue("Path", "Melravan" & Me.ToString)
+        reg.SetValue("Path", "Melravan" & index)
         ' The restart prompt appears only when the shared ok flag is True. Cancel keeps the form
-        ' open.
+        ' open and shows it again.
         If ok = True Then
             Select Case MsgBox("Do You Want Settings To Take Effect immediatly (Restart Explorer Only) ?", MsgBoxStyle.Exclamation + MsgBoxStyle.YesNoCancel, "Restart Explorer")
                 Case MsgBoxResult.Yes
                     restart_explorer()
                 Case MsgBoxResult.Cancel
                     e.Cancel = True
+                    Opacity = 1
             End Select
         End If
     End Sub
@@ -408,11 +409,8 @@ Partial Public Class Startup
         End If
     End Sub
 
-    ''' <summary>
-    ''' This writes through the shared reg set when the text page was shown, so a handler that
-    ''' reassigns reg before Apply redirects the write.
-    ''' </summary>
     Private Sub Txtapply_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Txtapply.Click
+        reg = reg_parser(cmd(2), cmd(3))
         ' Empty text deletes the value instead of storing an empty string.
         If Txtbox.Text <> "" Then
             reg.SetValue(cmd(4), Txtbox.Text)
@@ -506,7 +504,7 @@ Partial Public Class Startup
             End Try
         End If
     End Sub
-    Private Sub ExitToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ExitToolStripMenuItem.Click
+    Private Sub ExitToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ExitToolStripMenuItem.Click, ExitToolStripMenuItem1.Click
         Close()
     End Sub
 
@@ -515,13 +513,40 @@ Partial Public Class Startup
     End Sub
 
     ''' <summary>
-    ''' LastKey makes Regedit open at this key. End then stops the application at once, so
-    ''' FormClosing and its last-visit save do not run.
+    ''' LastKey makes Regedit open at the shown tweak's key. End then stops the application at
+    ''' once, so FormClosing and its last-visit save do not run.
     ''' </summary>
-    Private Sub Jump_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Jump.MouseDown
+    Private Sub Jump_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Jump.Click
         reg = Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Applets\Regedit", True)
-        reg.SetValue("LastKey", Me.ToString, RegistryValueKind.String)
+        reg.SetValue("LastKey", "My Computer\" & shown_key(), RegistryValueKind.String)
         Process.Start("Regedit.exe")
         End
+    End Sub
+
+    ''' <summary>
+    ''' The key that the shown tweak reads and writes, named as Backup Regfile names it. A category
+    ''' has none.
+    ''' </summary>
+    Private Function shown_key() As String
+        If subtask.Visible Then Return ""
+        Select Case cmd(0)
+            Case "One_Check"
+                If cmd(4).Split(",")(0) <> "" Then Return cmd(2) & "\" & cmd(3) & "\" & cmd(4).Split(",")(0)
+            Case "Run_control"
+                Return cmd(1) & "\" & cmd(2)
+            Case "App_Ristriction"
+                Return cmd(1) & "\" & cmd(2) & "\" & cmd(3) & "\" & cmd(4)
+            Case "List_view"
+                Return "HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\DriveIcons"
+        End Select
+        Return cmd(2) & "\" & cmd(3)
+    End Function
+
+    ''' <summary>
+    ''' Registers .melravan files to open with this program, which reads "open,<file>" from its
+    ''' command line.
+    ''' </summary>
+    Private Sub Associate_my_files() Handles AssociateMelravanFilesToolStripMenuItem.Click
+        Registry.ClassesRoot.CreateSubKey(".melravan\shell\open\command").SetValue("", Chr(34) & Application.ExecutablePath & Chr(34) & " open,%1")
     End Sub
 End Class

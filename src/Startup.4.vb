@@ -85,7 +85,7 @@ Partial Public Class Startup
         Button1_Click_1(sender, e)
     End Sub
     Private Sub JumpToRegistryToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles JumpToRegistryToolStripMenuItem.Click
-
+        Jump_Click(sender, e)
     End Sub
     Private Sub Startup_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
         ' 32 is Space, which toggles the single checkbox; 13 is Enter, which applies it.
@@ -127,12 +127,12 @@ Partial Public Class Startup
                     ' The selected node must sit under a node titled "My Computer"; the loop
                     ' climbs Parent, and reaching the root without a match dereferences Nothing.
                     Do Until selected_node.Text = "My Computer"
-                        str = "\" & selected_node.Index & Me.ToString
+                        str = "\" & selected_node.Index & str
                         selected_node = selected_node.Parent
                     Loop
                     ' Chr(1) ends the header: the loader checks the part before the first "\"
                     ' against "Melravan" and passes everything before Chr(1) to expand_tree.
-                    str = "Melravan" & Me.ToString & Chr(1)
+                    str = "Melravan" & str & Chr(1)
 
                     Select Case cmd(0)
                         Case "One_Check"
@@ -199,19 +199,19 @@ Partial Public Class Startup
         file.Close()
         Dim txt As String
         For Each ec As Byte In byt
-            txt = Me.ToString & Chr(ec Xor 170)
+            txt = txt & Chr(ec Xor 170)
         Next
         ' A file whose header does not start with "Melravan" is rejected before any setting
         ' changes.
-        If Me.ToString.Split("\")(0) = "Melravan" Then
-            expand_tree(Me.ToString.Split(Chr(1))(0))
+        If txt.Split("\")(0) = "Melravan" Then
+            expand_tree(txt.Split(Chr(1))(0))
             ' The payload is parsed by whichever panel is visible once expand_tree has run, so the
             ' file must come from the same tweak type.
             If One_Check.Visible = True Then
                 Try
                     ' Export wrote the Boolean as "True" or "False", which converts back
                     ' implicitly; any other text throws and reaches the Catch.
-                    One_chkbx.Checked = Me.ToString.Split(Chr(1))(1)
+                    One_chkbx.Checked = txt.Split(Chr(1))(1)
                     ' Each branch applies the loaded values at once by calling that panel's own
                     ' apply handler.
                     One_chk_apply_Click(str, e)
@@ -221,7 +221,7 @@ Partial Public Class Startup
                 End Try
             ElseIf Run_control.Visible = True Then
                 Try
-                    Dim data() As String = Me.ToString.Split(Chr(1))(1).Split(Chr(3))
+                    Dim data() As String = txt.Split(Chr(1))(1).Split(Chr(3))
                     Dim sp As String
                     Dim itm As ListViewItem
                     ' Existing items are cleared first, so the file replaces the list rather than
@@ -243,7 +243,7 @@ Partial Public Class Startup
                 End Try
             ElseIf Browes_GB.Visible = True Then
                 Try
-                    Path.Text = Me.ToString.Split(Chr(1))(1)
+                    Path.Text = txt.Split(Chr(1))(1)
                     Apply_Click(str, e)
                 Catch
                     MsgBox("File Currepted")
@@ -252,9 +252,9 @@ Partial Public Class Startup
                 Try
                     ' Each channel goes through FromArgb alone, so a value outside 0 to 255 throws
                     ' and shows the message instead of applying.
-                    RS.BackColor = Color.FromArgb(CInt(Me.ToString.Split(Chr(1))(1).Split(cmd(5))(0)), 0, 0)
-                    GS.BackColor = Color.FromArgb(0, CInt(Me.ToString.Split(Chr(1))(1).Split(cmd(5))(1)), 0)
-                    BS.BackColor = Color.FromArgb(0, 0, CInt(Me.ToString.Split(Chr(1))(1).Split(cmd(5))(2)))
+                    RS.BackColor = Color.FromArgb(CInt(txt.Split(Chr(1))(1).Split(cmd(5))(0)), 0, 0)
+                    GS.BackColor = Color.FromArgb(0, CInt(txt.Split(Chr(1))(1).Split(cmd(5))(1)), 0)
+                    BS.BackColor = Color.FromArgb(0, 0, CInt(txt.Split(Chr(1))(1).Split(cmd(5))(2)))
                     SRGB.BackColor = Color.FromArgb(RS.BackColor.R, GS.BackColor.G, BS.BackColor.B)
                     Clr_def.Checked = False
                     Apply_colour_Click(str, e)
@@ -263,14 +263,14 @@ Partial Public Class Startup
                 End Try
             ElseIf Txtedit.Visible = True Then
                 Try
-                    Txtbox.Text = Me.ToString.Split(Chr(1))(1)
+                    Txtbox.Text = txt.Split(Chr(1))(1)
                     Txtapply_Click(str, e)
                 Catch
                     MsgBox("File Currepted")
                 End Try
             ElseIf App_Ristriction.Visible = True Then
                 Try
-                    Dim data() As String = Me.ToString.Split(Chr(1))(1).Split(Chr(3))
+                    Dim data() As String = txt.Split(Chr(1))(1).Split(Chr(3))
                     Dim sp As String
                     App_list.Items.Clear()
                     For Each sp In data
@@ -285,7 +285,7 @@ Partial Public Class Startup
                 End Try
             ElseIf List_view.Visible = True Then
                 Try
-                    Dim data() As String = Me.ToString.Split(Chr(1))(1).Split(Chr(3))
+                    Dim data() As String = txt.Split(Chr(1))(1).Split(Chr(3))
                     Dim sp As String
                     Dim itm As ListViewItem
                     Icons.Items.Clear()
