@@ -161,7 +161,7 @@ Public Class PanelTests
     End Sub
 
     <Fact>
-    Public Sub Backup_Regfile_on_a_category_says_it_does_not_support_recursion()
+    Public Sub Backup_Regfile_saves_the_shown_tweak_and_on_a_category_says_it_cannot()
         Dim f As Startup = Start()
         Go(f, "Desktop")
         Dim told As Boolean
@@ -171,7 +171,20 @@ Public Class PanelTests
                                 End Sub)
         f.Button1.PerformClick()
         Assert.True(told)
+        Go(f, "MenuDelay")
+        f.Txtbox.Text = "250"
+        f.SFD.InitialDirectory = IO.Directory.CreateDirectory(IO.Path.GetTempFileName() & ".d").FullName
+        Answer("Save As", Sub(d) Click(d, "Save"))
+        f.BackupRegfileToolStripMenuItem.PerformClick()
+        Assert.Equal("Windows Registry Editor Version 5.00" & vbCrLf & vbCrLf & "[HKEY_CURRENT_USER\Control Panel\Desktop]" & vbCrLf & """MenuShowDelay"" =""250""", IO.File.ReadAllText(IO.Path.Combine(f.SFD.InitialDirectory, "Menu Delay.reg")))
         Finish(f)
+    End Sub
+
+    ''' <summary>Clicks the button of a dialog that has that text.</summary>
+    Private Sub Click(ByVal c As Control, ByVal text As String)
+        For Each child As Control In c.Controls
+            If TypeOf child Is Button And child.Text = text Then CType(child, Button).PerformClick() Else Click(child, text)
+        Next
     End Sub
 
     Private Sub Press(ByVal f As Startup, ByVal key As Char)

@@ -101,7 +101,7 @@ Public Module Program
     Function Run(ByVal program As String, ByVal args As String, Optional ByVal input As String = "") As String
         Dim p As Process = Process.Start(New ProcessStartInfo("mono", Chr(34) & IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, program) & Chr(34) & " " & args) With {.UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardInput = True})
         p.StandardInput.WriteLine(input)
-        p.WaitForExit()
+        If Not p.WaitForExit(30000) Then p.Kill()
         End_explorer()
         Return p.StandardOutput.ReadToEnd()
     End Function

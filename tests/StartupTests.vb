@@ -140,11 +140,14 @@ Public Class StartupTests
     <Fact>
     Public Sub Cancel_keeps_the_window_and_closing_works_from_any_node()
         Dim f As Startup = Start()
-        Go(f, "DesktopColour")
+        Go(f, "MenuDelay")
         Answer("Restart Explorer", DialogResult.Cancel)
         f.ExitToolStripMenuItem.PerformClick()
         Assert.True(f.Visible)
         Assert.Equal(1.0, f.Opacity)
+        f.Txtbox.Text = "300"
+        f.Txtapply.PerformClick()
+        Assert.Equal("300", Key("Control Panel\Desktop").GetValue("MenuShowDelay"))
         Go(f, "MyComputer")
         Answer("Restart Explorer", DialogResult.No)
         f.ExitToolStripMenuItem1.PerformClick()
