@@ -550,7 +550,9 @@ Partial Class Startup
         'tray
         '
         Me.tray.ContextMenuStrip = Me.traymenu
+        Me.tray.Icon = Me.Icon
         Me.tray.Text = "Win manager"
+        Me.tray.Visible = True
         Me.traymenu.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ExitToolStripMenuItem1})
         Me.traymenu.Name = "traymenu"
         Me.ExitToolStripMenuItem1.Text = "Exit"
