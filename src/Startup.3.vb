@@ -172,7 +172,7 @@ Partial Public Class Startup
         Dim back As RegistryKey = reg_parser(cmd(1), "software")
         back = back.CreateSubKey("Win manager")
         Try
-            back.DeleteSubKey("Run_manager")
+            back.DeleteSubKey("Run_manager", False)
             Dim us() As String = reg.GetValueNames
             For Each str As String In us
                 us(0) = str
@@ -415,7 +415,7 @@ Partial Public Class Startup
         If Txtbox.Text <> "" Then
             reg.SetValue(cmd(4), Txtbox.Text)
         Else
-            reg.DeleteValue(cmd(4))
+            reg.DeleteValue(cmd(4), False)
         End If
     End Sub
 

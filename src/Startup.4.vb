@@ -44,15 +44,15 @@ Partial Public Class Startup
                         str += "[" & cmd(1) & "\" & cmd(2) & "]"
                         For Each i As ListViewItem In Runs.Items
                             If i.Checked = True Then
-                                str += vbCrLf & chr & i.Text & chr & " = " & chr & i.SubItems(1).Text & chr
+                                str += vbCrLf & chr & i.Text.Replace("\", "\\").Replace(chr, "\" & chr) & chr & " = " & chr & i.SubItems(1).Text.Replace("\", "\\").Replace(chr, "\" & chr) & chr
                             End If
                         Next
                     Case "Browes_GB"
-                        str += "[" & cmd(2) & "\" & cmd(3) & "]" & vbCrLf & chr & cmd(4) & chr & " =" & chr & Path.Text & chr
+                        str += "[" & cmd(2) & "\" & cmd(3) & "]" & vbCrLf & chr & cmd(4) & chr & " =" & chr & Path.Text.Replace("\", "\\").Replace(chr, "\" & chr) & chr
                     Case "Colour"
                         str += "[" & cmd(2) & "\" & cmd(3) & "]" & vbCrLf & chr & cmd(4) & chr & " =" & chr & cmd(6) & chr
                     Case "Txtedit"
-                        str += "[" & cmd(2) & "\" & cmd(3) & "]" & vbCrLf & chr & cmd(4) & chr & " =" & chr & Txtbox.Text & chr
+                        str += "[" & cmd(2) & "\" & cmd(3) & "]" & vbCrLf & chr & cmd(4) & chr & " =" & chr & Txtbox.Text.Replace("\", "\\").Replace(chr, "\" & chr) & chr
                     Case "App_Ristriction"
                         ' A Dword 1 flag named cmd(4) goes under the key, then a subkey named
                         ' cmd(4) lists each application.
@@ -60,7 +60,7 @@ Partial Public Class Startup
 
                         str += "[" & cmd(1) & "\" & cmd(2) & "\" & cmd(3) & "\" & cmd(4) & "]"
                         For Each i As ListViewItem In App_list.Items
-                            str += vbCrLf & chr & i.Text & chr & " = " & chr
+                            str += vbCrLf & chr & i.Text.Replace("\", "\\").Replace(chr, "\" & chr) & chr & " = " & chr
                             Dim data() As String = i.Text.Split("\")
                             ' The value data is the last path segment, e.g. C:\Tools\app.exe gives
                             ' app.exe.

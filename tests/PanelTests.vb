@@ -90,6 +90,11 @@ Public Class PanelTests
         Assert.Equal({"Saved"}, run.GetValueNames())
         Assert.Equal({"Live"}, backup.GetValueNames())
         Assert.Equal("live.exe", backup.GetValue("Live"))
+        Registry.CurrentUser.DeleteSubKeyTree("Software\Win manager\Run_manager")
+        rows("Saved").Selected = True
+        f.run_remove.PerformClick()
+        f.Run_apply.PerformClick()
+        Assert.Empty(run.GetValueNames())
         Finish(f)
     End Sub
 
@@ -139,6 +144,7 @@ Public Class PanelTests
         f.Txtbox.Text = ""
         f.Txtapply.PerformClick()
         Assert.Null(Key("Control Panel\Desktop").GetValue("MenuShowDelay"))
+        f.Txtapply.PerformClick()
         Finish(f)
     End Sub
 
@@ -177,6 +183,16 @@ Public Class PanelTests
         Answer("Save As", Sub(d) Click(d, "Save"))
         f.BackupRegfileToolStripMenuItem.PerformClick()
         Assert.Equal("Windows Registry Editor Version 5.00" & vbCrLf & vbCrLf & "[HKEY_CURRENT_USER\Control Panel\Desktop]" & vbCrLf & """MenuShowDelay"" =""250""", IO.File.ReadAllText(IO.Path.Combine(f.SFD.InitialDirectory, "Menu Delay.reg")))
+        Go(f, "Wallpaper")
+        f.Path.Text = "C:\Pictures\sea.bmp"
+        Answer("Save As", Sub(d) Click(d, "Save"))
+        f.BackupRegfileToolStripMenuItem.PerformClick()
+        Assert.EndsWith("""Wallpaper"" =""C:\\Pictures\\sea.bmp""", IO.File.ReadAllText(IO.Path.Combine(f.SFD.InitialDirectory, "Wallpaper.reg")))
+        Key("Software\Microsoft\Windows\CurrentVersion\Run").SetValue("Tool", """C:\Tools\tool.exe"" /min")
+        Go(f, "StartupPrograms")
+        Answer("Save As", Sub(d) Click(d, "Save"))
+        f.BackupRegfileToolStripMenuItem.PerformClick()
+        Assert.Contains("""Tool"" = ""\""C:\\Tools\\tool.exe\"" /min""", IO.File.ReadAllText(IO.Path.Combine(f.SFD.InitialDirectory, "Startup Programs.reg")))
         Finish(f)
     End Sub
 

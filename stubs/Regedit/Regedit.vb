@@ -19,10 +19,12 @@ Module Regedit
                 Dim path() As String = line.Trim("["c, "]"c).Split(New Char() {"\"c}, 2)
                 key = hive(path(0)).CreateSubKey(path(1))
             ElseIf line.StartsWith("""") Then
-                Dim name As String = line.Substring(1, line.IndexOf(""""c, 1) - 1)
-                Dim data As String = line.Substring(line.IndexOf("="c, name.Length + 2) + 1).Trim()
+                ' A quoted name or string escapes "\" and a quote with a backslash.
+                Dim parts As Text.RegularExpressions.Match = Text.RegularExpressions.Regex.Match(line, "^""((?:\\.|[^""\\])*)""\s*=\s*(.*)$")
+                Dim name As String = Text.RegularExpressions.Regex.Replace(parts.Groups(1).Value, "\\(.)", "$1")
+                Dim data As String = parts.Groups(2).Value
                 If data.StartsWith("""") Then
-                    key.SetValue(name, data.Trim(""""c))
+                    key.SetValue(name, Text.RegularExpressions.Regex.Replace(data.Substring(1, data.Length - 2), "\\(.)", "$1"))
                 Else
                     key.SetValue(name, Convert.ToInt32(data.Split(":"c)(1), 16), RegistryValueKind.DWord)
                 End If
