@@ -47,11 +47,14 @@ Public Module Program
 
     ''' <summary>
     ''' Closes the main window without its restart question, and disposes the dialogs that it
-    ''' showed, whose finalizers would fail when the test domain unloads.
+    ''' showed, whose finalizers would fail when the test domain unloads. Mono writes a changed key
+    ''' to disk up to 3 s later, so the keys that a program run by Run writes too are written now.
     ''' </summary>
     Sub Finish(ByVal f As Startup)
         Startup.ok = False
         If Not f.IsDisposed Then f.Close()
+        Key("Software\Win manager\Lastvisit").Flush()
+        Registry.ClassesRoot.CreateSubKey(".melravan\shell\open\command").Flush()
         With Win_manager.My.MyProject.Forms
             .Password = Nothing
             .Preferences = Nothing
