@@ -44,15 +44,15 @@ Partial Public Class Startup
                         str += "[" & cmd(1) & "\" & cmd(2) & "]"
                         For Each i As ListViewItem In Runs.Items
                             If i.Checked = True Then
-                                str += vbCrLf & chr & i.Text.Replace("\", "\\").Replace(chr, "\" & chr) & chr & " = " & chr & i.SubItems(1).Text.Replace("\", "\\").Replace(chr, "\" & chr) & chr
+                                str += vbCrLf & chr & reg_string(i.Text) & chr & " = " & chr & reg_string(i.SubItems(1).Text) & chr
                             End If
                         Next
                     Case "Browes_GB"
-                        str += "[" & cmd(2) & "\" & cmd(3) & "]" & vbCrLf & chr & cmd(4) & chr & " =" & chr & Path.Text.Replace("\", "\\").Replace(chr, "\" & chr) & chr
+                        str += "[" & cmd(2) & "\" & cmd(3) & "]" & vbCrLf & chr & cmd(4) & chr & " =" & chr & reg_string(Path.Text) & chr
                     Case "Colour"
                         str += "[" & cmd(2) & "\" & cmd(3) & "]" & vbCrLf & chr & cmd(4) & chr & " =" & chr & cmd(6) & chr
                     Case "Txtedit"
-                        str += "[" & cmd(2) & "\" & cmd(3) & "]" & vbCrLf & chr & cmd(4) & chr & " =" & chr & Txtbox.Text.Replace("\", "\\").Replace(chr, "\" & chr) & chr
+                        str += "[" & cmd(2) & "\" & cmd(3) & "]" & vbCrLf & chr & cmd(4) & chr & " =" & chr & reg_string(Txtbox.Text) & chr
                     Case "App_Ristriction"
                         ' A Dword 1 flag named cmd(4) goes under the key, then a subkey named
                         ' cmd(4) lists each application.
@@ -60,7 +60,7 @@ Partial Public Class Startup
 
                         str += "[" & cmd(1) & "\" & cmd(2) & "\" & cmd(3) & "\" & cmd(4) & "]"
                         For Each i As ListViewItem In App_list.Items
-                            str += vbCrLf & chr & i.Text.Replace("\", "\\").Replace(chr, "\" & chr) & chr & " = " & chr
+                            str += vbCrLf & chr & reg_string(i.Text) & chr & " = " & chr
                             Dim data() As String = i.Text.Split("\")
                             ' The value data is the last path segment, e.g. C:\Tools\app.exe gives
                             ' app.exe.
@@ -77,6 +77,12 @@ Partial Public Class Startup
             MsgBox("This Option Does Not Support Recursion." & vbCrLf & "Unable To Save Registry", MsgBoxStyle.Information Or MsgBoxStyle.OkOnly, "Registry Tree")
         End If
     End Sub
+    ''' <summary>
+    ''' Text as a .reg file quotes it: "\" and a quote are escaped with a backslash.
+    ''' </summary>
+    Private Function reg_string(ByVal text As String) As String
+        Return text.Replace("\", "\\").Replace(Chr(34), "\" & Chr(34))
+    End Function
     Private Sub SearchToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SearchToolStripMenuItem.Click
         Search.Show()
     End Sub
