@@ -12,7 +12,7 @@ Partial Public Class Startup
     Inherits DevComponents.DotNetBar.Office2007Form
 
 #Region "user save and load"
-    Private Sub Button1_Click_1(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button1.Click
+    Private Sub Button1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button1.Click
         ' Only single-key tweaks can be written; panels that cover a subtree show the message
         ' below instead.
         If subtask.Visible = False And List_view.Visible = False Then
@@ -88,7 +88,7 @@ Partial Public Class Startup
     End Sub
     Private Sub BackupRegfileToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BackupRegfileToolStripMenuItem.Click
         ' The menu entry shares the button's checks and output.
-        Button1_Click_1(sender, e)
+        Button1_Click(sender, e)
     End Sub
     Private Sub JumpToRegistryToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles JumpToRegistryToolStripMenuItem.Click
         Jump_Click(sender, e)
@@ -122,9 +122,9 @@ Partial Public Class Startup
             If subtask.Visible = False Then
                 ' Day, month and year are unpadded and space-separated, so the file name never
                 ' contains "/" or ":".
-                Dim ext As String = " (" & Date.Today.Day & " " & Date.Today.Month & " " & Date.Today.Year & ")"
+                Dim date_suffix As String = " (" & Date.Today.Day & " " & Date.Today.Month & " " & Date.Today.Year & ")"
                 SFD.Filter = "Win Manager File|*.melravan"
-                SFD.FileName = TreeView1.SelectedNode.Text & ext
+                SFD.FileName = TreeView1.SelectedNode.Text & date_suffix
                 If SFD.ShowDialog = Windows.Forms.DialogResult.OK Then
                     Dim file As System.IO.FileStream
                     file = SFD.OpenFile
@@ -194,7 +194,7 @@ Partial Public Class Startup
             End If
         End If
     End Sub
-    Private Sub load_melravan(ByVal filename As String, ByVal cl As Boolean)
+    Private Sub load_melravan(ByVal filename As String, ByVal close_after As Boolean)
         Dim e As System.EventArgs
         Dim file As New System.IO.FileStream(filename, IO.FileMode.Open)
         Dim str As New Object
@@ -243,14 +243,14 @@ Partial Public Class Startup
 
                         End If
                     Next
-                    Button2_Click(str, e)
+                    Run_apply_Click(str, e)
                 Catch
                     MsgBox("File Currepted")
                 End Try
             ElseIf Browes_GB.Visible = True Then
                 Try
                     Path.Text = txt.Split(Chr(1))(1)
-                    Apply_Click(str, e)
+                    Apply_Browes_Click(str, e)
                 Catch
                     MsgBox("File Currepted")
                 End Try
@@ -307,14 +307,14 @@ Partial Public Class Startup
                         End If
 
                     Next
-                    hdd_Click(str, e)
+                    Hdd_Apply_Click(str, e)
                 Catch ex As Exception
                     MsgBox("File Currepted")
                 End Try
             End If
-            ' cl closes the form once the settings are applied; restart_explorer runs afterwards
-            ' either way, even when parsing failed.
-            If cl = True Then
+            ' close_after closes the form once the settings are applied; restart_explorer runs
+            ' afterwards either way, even when parsing failed.
+            If close_after = True Then
                 Me.Close()
             End If
             restart_explorer()

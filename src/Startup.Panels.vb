@@ -60,8 +60,8 @@ Partial Public Class Startup
                 ' subkey name. Under Mono a drive is a mount point such as "/", which its registry
                 ' would take as a path out of the registry, so "/" becomes "_".
                 itm.Text = drivename.Name.Split(":")(0).Replace("/", "_")
-                ' "Not Selected" is the sentinel for no icon chosen. hdd_Click and ItemCheck both
-                ' compare against this exact text.
+                ' "Not Selected" is the sentinel for no icon chosen. Hdd_Apply_Click and ItemCheck
+                ' both compare against this exact text.
                 itm.SubItems.Add("Not Selected")
                 Icons.Items.Add(itm)
             End If
@@ -93,7 +93,7 @@ Partial Public Class Startup
         End If
     End Sub
 
-    Private Sub hdd_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Hdd_Apply.Click
+    Private Sub Hdd_Apply_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Hdd_Apply.Click
         For Each item As ListViewItem In Icons.Items
             If item.Checked Then
                 If item.SubItems(1).Text <> "Not Selected" Then
@@ -119,13 +119,13 @@ Partial Public Class Startup
 
     ''' <summary>
     ''' ItemCheck fires before Checked changes, so True here means the box is being cleared. The
-    ''' path then resets to the sentinel that hdd_Click skips.
+    ''' path then resets to the sentinel that Hdd_Apply_Click skips.
     ''' </summary>
     Private Sub Icons_ItemCheck(ByVal sender As Object, ByVal e As System.Windows.Forms.ItemCheckEventArgs) Handles Icons.ItemCheck
         If Icons.Items(e.Index).Checked Then Icons.Items(e.Index).SubItems(1).Text = "Not Selected"
     End Sub
 
-    Private Sub Run_control_visibility_changed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Run_control.VisibleChanged
+    Private Sub Run_control_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Run_control.VisibleChanged
         If Run_control.Visible Then
             Runs.Items.Clear()
             If Run_control.Visible Then
@@ -156,7 +156,7 @@ Partial Public Class Startup
         End If
     End Sub
 
-    Private Sub Button3_Click_1(ByVal sender As Object, ByVal e As System.EventArgs) Handles run_remove.Click
+    Private Sub run_remove_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles run_remove.Click
         Try
             Runs.Items.Remove(Runs.SelectedItems.Item(0))
         Catch
@@ -167,7 +167,7 @@ Partial Public Class Startup
     ''' Both keys are rebuilt from the list. The Run_manager backup subkey and every value of the
     ''' live key are cleared first, and any exception stops the clearing at that point.
     ''' </summary>
-    Private Sub Button2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Run_apply.Click
+    Private Sub Run_apply_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Run_apply.Click
         reg = reg_parser(cmd(1), cmd(2))
         Dim back As RegistryKey = reg_parser(cmd(1), "software")
         back = back.CreateSubKey("Win manager")
@@ -200,7 +200,7 @@ Partial Public Class Startup
         Next
     End Sub
 
-    Private Sub Button3_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Run_add.Click
+    Private Sub Run_add_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Run_add.Click
         Ofd.Filter = cmd(6)
         If Ofd.ShowDialog = Windows.Forms.DialogResult.OK Then
             Dim segments() As String = Ofd.FileName.Split("\")
@@ -245,7 +245,7 @@ Partial Public Class Startup
 
         End If
     End Sub
-    Private Sub Button4_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Browes_button.Click
+    Private Sub Browes_button_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Browes_button.Click
         ' A non-empty filter in cmd(6) means the setting is a file. An empty one means a folder.
         If cmd(6) <> "" Then
             Ofd.Filter = cmd(6)
@@ -262,7 +262,7 @@ Partial Public Class Startup
     End Sub
 #End Region
 #Region "Group Box Browes Events"
-    Private Sub Apply_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Apply_Browes.Click
+    Private Sub Apply_Browes_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Apply_Browes.Click
         reg = reg_parser(cmd(2), cmd(3))
         If Default_.Checked Then
             reg.SetValue(cmd(4), cmd(5), RegistryValueKind.String)
@@ -270,7 +270,7 @@ Partial Public Class Startup
             reg.SetValue(cmd(4), Path.Text, RegistryValueKind.String)
         End If
     End Sub
-    Private Sub Default__CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles Default_.CheckStateChanged
+    Private Sub Default__CheckStateChanged(ByVal sender As Object, ByVal e As EventArgs) Handles Default_.CheckStateChanged
         If sender.checked = True Then Path.Text = cmd(5)
     End Sub
 #End Region
@@ -391,7 +391,7 @@ Partial Public Class Startup
 #End Region
 
 #Region "Text Edit Group Box"
-    Private Sub Txtedit_Enter(ByVal sender As Object, ByVal e As EventArgs) Handles Txtedit.VisibleChanged
+    Private Sub Txtedit_VisibleChanged(ByVal sender As Object, ByVal e As EventArgs) Handles Txtedit.VisibleChanged
         If Txtedit.Visible Then
             txtlabel.Text = cmd(1)
             reg = reg_parser(cmd(2), cmd(3))
@@ -435,7 +435,7 @@ Partial Public Class Startup
 #End Region
 #Region "Ontop CheckBox"
 
-    Private Sub OntopToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles OntopToolStripMenuItem.CheckedChanged
+    Private Sub OntopToolStripMenuItem_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles OntopToolStripMenuItem.CheckedChanged
         If sender.checked = True Then
             TopMost = True
         Else
@@ -447,7 +447,7 @@ Partial Public Class Startup
         Preferences.ShowDialog()
     End Sub
 
-    Private Sub App_Ristriction_Enter(ByVal sender As Object, ByVal e As EventArgs) Handles App_Ristriction.VisibleChanged
+    Private Sub App_Ristriction_VisibleChanged(ByVal sender As Object, ByVal e As EventArgs) Handles App_Ristriction.VisibleChanged
         If App_Ristriction.Visible Then
             App_list.Items.Clear()
             reg = reg_parser(cmd(1), cmd(2))
@@ -508,7 +508,7 @@ Partial Public Class Startup
         Close()
     End Sub
 
-    Private Sub Button2_Click_1(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button2.Click
+    Private Sub Button2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button2.Click
         restart_explorer()
     End Sub
 

@@ -98,13 +98,13 @@ jump:
         Next
         TreeView1.SelectedNode = TreeView1.SelectedNode.Nodes(CInt(a(i)))
     End Sub
-    Private Sub displayinfo(ByVal e As TreeNode)
+    Private Sub displayinfo(ByVal node As TreeNode)
         tasks.Items.Clear()
-        taskname.Text = e.Text
-        info.Text = e.ToolTipText
-        selected_node = e
-        img.Image = Img_big.Images(e.ImageIndex)
-        If e.Nodes.Count > 0 Then
+        taskname.Text = node.Text
+        info.Text = node.ToolTipText
+        selected_node = node
+        img.Image = Img_big.Images(node.ImageIndex)
+        If node.Nodes.Count > 0 Then
             One_Check.Visible = False
             List_view.Visible = False
             Run_control.Visible = False
@@ -114,9 +114,9 @@ jump:
             Txtedit.Visible = False
             subtask.Visible = True
             Dim i As Integer
-            For i = 0 To e.Nodes.Count - 1
-                tasks.Items.Add(e.Nodes(i).Text)
-                tasks.Items(i).ImageIndex = e.Nodes(i).ImageIndex
+            For i = 0 To node.Nodes.Count - 1
+                tasks.Items.Add(node.Nodes(i).Text)
+                tasks.Items(i).ImageIndex = node.Nodes(i).ImageIndex
             Next
         Else
             subtask.Visible = False
