@@ -22,8 +22,7 @@ Partial Public Class Startup
                 Dim file As System.IO.FileStream
                 file = SFD.OpenFile
                 Dim str = "Windows Registry Editor Version 5.00" & vbCrLf & vbCrLf
-                Dim ec As Byte
-                Dim chr As Char = System.Char.ConvertFromUtf32(34)
+                Dim quote As Char = ControlChars.Quote
                 Select Case cmd(0)
                     Case "One_Check"
                         str += "[" & cmd(2) & "\" & cmd(3)
@@ -32,11 +31,11 @@ Partial Public Class Startup
                         If cmd(4).Split(",")(0) <> "" Then
                             str += "\" & cmd(4).Split(",")(0)
                         End If
-                        str += "]" & vbCrLf & chr & cmd(5) & chr & " ="
+                        str += "]" & vbCrLf & quote & cmd(5) & quote & " ="
                         ' "Str" writes a quoted string; anything else writes cmd(7) after "Dword:"
                         ' unchanged, so it must already be in the hex form .reg files expect.
                         If cmd(6) = "Str" Then
-                            str += chr & cmd(7) & chr
+                            str += quote & cmd(7) & quote
                         Else
                             str += "Dword:" & cmd(7)
                         End If
@@ -44,32 +43,31 @@ Partial Public Class Startup
                         str += "[" & cmd(1) & "\" & cmd(2) & "]"
                         For Each i As ListViewItem In Runs.Items
                             If i.Checked = True Then
-                                str += vbCrLf & chr & reg_string(i.Text) & chr & " = " & chr & reg_string(i.SubItems(1).Text) & chr
+                                str += vbCrLf & quote & reg_string(i.Text) & quote & " = " & quote & reg_string(i.SubItems(1).Text) & quote
                             End If
                         Next
                     Case "Browes_GB"
-                        str += "[" & cmd(2) & "\" & cmd(3) & "]" & vbCrLf & chr & cmd(4) & chr & " =" & chr & reg_string(Path.Text) & chr
+                        str += "[" & cmd(2) & "\" & cmd(3) & "]" & vbCrLf & quote & cmd(4) & quote & " =" & quote & reg_string(Path.Text) & quote
                     Case "Colour"
-                        str += "[" & cmd(2) & "\" & cmd(3) & "]" & vbCrLf & chr & cmd(4) & chr & " =" & chr & cmd(6) & chr
+                        str += "[" & cmd(2) & "\" & cmd(3) & "]" & vbCrLf & quote & cmd(4) & quote & " =" & quote & cmd(6) & quote
                     Case "Txtedit"
-                        str += "[" & cmd(2) & "\" & cmd(3) & "]" & vbCrLf & chr & cmd(4) & chr & " =" & chr & reg_string(Txtbox.Text) & chr
+                        str += "[" & cmd(2) & "\" & cmd(3) & "]" & vbCrLf & quote & cmd(4) & quote & " =" & quote & reg_string(Txtbox.Text) & quote
                     Case "App_Ristriction"
                         ' A Dword 1 flag named cmd(4) goes under the key, then a subkey named
                         ' cmd(4) lists each application.
-                        str += "[" & cmd(1) & "\" & cmd(2) & "\" & cmd(3) & "]" & vbCrLf & chr & cmd(4) & chr & " =Dword:1" & vbCrLf & vbCrLf
+                        str += "[" & cmd(1) & "\" & cmd(2) & "\" & cmd(3) & "]" & vbCrLf & quote & cmd(4) & quote & " =Dword:1" & vbCrLf & vbCrLf
 
                         str += "[" & cmd(1) & "\" & cmd(2) & "\" & cmd(3) & "\" & cmd(4) & "]"
                         For Each i As ListViewItem In App_list.Items
-                            str += vbCrLf & chr & reg_string(i.Text) & chr & " = " & chr
+                            str += vbCrLf & quote & reg_string(i.Text) & quote & " = " & quote
                             Dim data() As String = i.Text.Split("\")
                             ' The value data is the last path segment, e.g. C:\Tools\app.exe gives
                             ' app.exe.
-                            str += data(data.Length - 1) & chr
+                            str += data(data.Length - 1) & quote
                         Next
                 End Select
-                For Each Bys As Char In str
-                    ec = Asc(Bys)
-                    file.WriteByte(ec)
+                For Each character As Char In str
+                    file.WriteByte(Asc(character))
                 Next
                 file.Close()
             End If
@@ -81,7 +79,7 @@ Partial Public Class Startup
     ''' Text as a .reg file quotes it: "\" and a quote are escaped with a backslash.
     ''' </summary>
     Private Function reg_string(ByVal text As String) As String
-        Return text.Replace("\", "\\").Replace(Chr(34), "\" & Chr(34))
+        Return text.Replace("\", "\\").Replace(ControlChars.Quote, "\" & ControlChars.Quote)
     End Function
     Private Sub SearchToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SearchToolStripMenuItem.Click
         Search.Show()
@@ -168,13 +166,11 @@ Partial Public Class Startup
                                 str += i.Text & Chr(3)
                             Next
                     End Select
-                    Dim ec As Byte
-                    For Each Bys As Char In str
+                    For Each character As Char In str
                         ' Each character is XORed with 170 and load_melravan XORs every byte with
                         ' 170 again, which restores it; one byte per character, so only codes up
                         ' to 255 round-trip.
-                        ec = Asc(Bys) Xor 170
-                        file.WriteByte(ec)
+                        file.WriteByte(Asc(character) Xor 170)
                     Next
                     file.Close()
                 End If
@@ -195,10 +191,7 @@ Partial Public Class Startup
         End If
     End Sub
     Private Sub load_melravan(ByVal filename As String, ByVal close_after As Boolean)
-        Dim e As System.EventArgs
         Dim file As New System.IO.FileStream(filename, IO.FileMode.Open)
-        Dim str As New Object
-        str = Me
         ' The whole file is read in one call, so its length must fit in an Integer.
         Dim byt(file.Length - 1) As Byte
         file.Read(byt, 0, file.Length)
@@ -220,7 +213,7 @@ Partial Public Class Startup
                     One_chkbx.Checked = txt.Split(Chr(1))(1)
                     ' Each branch applies the loaded values at once by calling that panel's own
                     ' apply handler.
-                    One_chk_apply_Click(str, e)
+                    One_chk_apply_Click(Me, EventArgs.Empty)
 
                 Catch
                     MsgBox("File Currepted")
@@ -243,14 +236,14 @@ Partial Public Class Startup
 
                         End If
                     Next
-                    Run_apply_Click(str, e)
+                    Run_apply_Click(Me, EventArgs.Empty)
                 Catch
                     MsgBox("File Currepted")
                 End Try
             ElseIf Browes_GB.Visible = True Then
                 Try
                     Path.Text = txt.Split(Chr(1))(1)
-                    Apply_Browes_Click(str, e)
+                    Apply_Browes_Click(Me, EventArgs.Empty)
                 Catch
                     MsgBox("File Currepted")
                 End Try
@@ -263,14 +256,14 @@ Partial Public Class Startup
                     BS.BackColor = Color.FromArgb(0, 0, CInt(txt.Split(Chr(1))(1).Split(cmd(5))(2)))
                     SRGB.BackColor = Color.FromArgb(RS.BackColor.R, GS.BackColor.G, BS.BackColor.B)
                     Clr_def.Checked = False
-                    Apply_colour_Click(str, e)
+                    Apply_colour_Click(Me, EventArgs.Empty)
                 Catch
                     MsgBox("File Currepted")
                 End Try
             ElseIf Txtedit.Visible = True Then
                 Try
                     Txtbox.Text = txt.Split(Chr(1))(1)
-                    Txtapply_Click(str, e)
+                    Txtapply_Click(Me, EventArgs.Empty)
                 Catch
                     MsgBox("File Currepted")
                 End Try
@@ -280,12 +273,11 @@ Partial Public Class Startup
                     Dim sp As String
                     App_list.Items.Clear()
                     For Each sp In data
-                        data(0) = sp
-                        If data(0) <> "" Then
-                            App_list.Items.Add(data(0))
+                        If sp <> "" Then
+                            App_list.Items.Add(sp)
                         End If
                     Next
-                    Btn_Apply_Click(str, e)
+                    Btn_Apply_Click(Me, EventArgs.Empty)
                 Catch
                     MsgBox("File Currepted")
                 End Try
@@ -296,18 +288,17 @@ Partial Public Class Startup
                     Dim itm As ListViewItem
                     Icons.Items.Clear()
                     For Each sp In data
-                        data(0) = sp
-                        If data(0) <> "" Then
+                        If sp <> "" Then
                             itm = New ListViewItem()
 
-                            itm.Checked = data(0).Split(Chr(2))(0)
-                            itm.Text = data(0).Split(Chr(2))(1)
-                            itm.SubItems.Add(data(0).Split(Chr(2))(2))
+                            itm.Checked = sp.Split(Chr(2))(0)
+                            itm.Text = sp.Split(Chr(2))(1)
+                            itm.SubItems.Add(sp.Split(Chr(2))(2))
                             Icons.Items.Add(itm)
                         End If
 
                     Next
-                    Hdd_Apply_Click(str, e)
+                    Hdd_Apply_Click(Me, EventArgs.Empty)
                 Catch ex As Exception
                     MsgBox("File Currepted")
                 End Try

@@ -173,10 +173,9 @@ Partial Public Class Startup
         back = back.CreateSubKey("Win manager")
         Try
             back.DeleteSubKey("Run_manager", False)
-            Dim us() As String = reg.GetValueNames
-            For Each str As String In us
-                us(0) = str
-                reg.DeleteValue(us(0))
+            Dim names() As String = reg.GetValueNames
+            For Each str As String In names
+                reg.DeleteValue(str)
             Next
         Catch
         End Try
@@ -459,8 +458,7 @@ Partial Public Class Startup
                 reg = reg.CreateSubKey(cmd(4))
                 Dim itms() As String = reg.GetValueNames
                 For Each itm In itms
-                    itms(0) = itm
-                    App_list.Items.Add(itms(0))
+                    App_list.Items.Add(itm)
                 Next
 
             End If
@@ -547,6 +545,6 @@ Partial Public Class Startup
     ''' command line.
     ''' </summary>
     Private Sub Associate_my_files() Handles AssociateMelravanFilesToolStripMenuItem.Click
-        Registry.ClassesRoot.CreateSubKey(".melravan\shell\open\command").SetValue("", Chr(34) & Application.ExecutablePath & Chr(34) & " open,%1")
+        Registry.ClassesRoot.CreateSubKey(".melravan\shell\open\command").SetValue("", ControlChars.Quote & Application.ExecutablePath & ControlChars.Quote & " open,%1")
     End Sub
 End Class
