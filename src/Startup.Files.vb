@@ -1,13 +1,8 @@
 Imports System
-Imports System.IO.Ports
 Imports System.Management
 Imports Microsoft.Win32
 Imports System.Drawing
-Imports DevComponents.DotNetBar.Metro
 Imports DevComponents.DotNetBar
-Imports DevComponents.Editors
-Imports DevComponents.Editors.DateTimeAdv
-Imports DevComponents.Schedule
 Partial Public Class Startup
     Inherits DevComponents.DotNetBar.Office2007Form
 
@@ -92,9 +87,9 @@ Partial Public Class Startup
         Jump_Click(sender, e)
     End Sub
     Private Sub Startup_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
-        ' 32 is Space, which toggles the single checkbox; 13 is Enter, which applies it.
+        ' Space toggles the single checkbox; Enter applies it.
         Select Case Asc(e.KeyChar)
-            Case 32
+            Case Keys.Space
                 If One_Check.Visible = True Then
                     ' A focused checkbox already toggles itself on Space, so toggling it here as
                     ' well would undo the press.
@@ -106,7 +101,7 @@ Partial Public Class Startup
                         End If
                     End If
                 End If
-            Case 13
+            Case Keys.Enter
                 If One_Check.Visible = True Then
                     One_chk_apply_Click(sender, e)
                 End If

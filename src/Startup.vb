@@ -36,7 +36,6 @@ Partial Public Class Startup
     ''' </summary>
     Dim selected_node As TreeNode
     Dim reg As RegistryKey
-    Dim String1 As String
     Dim cmd() As String
 
     ''' <summary>
